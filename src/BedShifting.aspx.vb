@@ -192,7 +192,7 @@ Public Class IP_BedShift
         sRoomCategory = Hid_Bed_Code.Value
 
 
-        oGenfunction.ConvertToDate(txtOccuppiedDate.Value, oPtDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
+        ConvertToDate(txtOccuppiedDate.Value, oPtDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
         CheckOccupyDatesg = oInPatientBLL.CheckOccupDate(oPtDto.OccupyDate, Div_IP_Number.InnerText)
         Select Case CheckOccupyDatesg
             Case Is = "LG"
@@ -217,7 +217,7 @@ Public Class IP_BedShift
         oDtGetCurrentDate = oInPatientBLL.GetCurrentDate()
         If oDtGetCurrentDate.Rows.Count > 0 Then
             If Not IsDBNull(oDtGetCurrentDate.Rows(0)("CurrentDate")) Then
-                oGenfunction.ConvertToDate(CStr(oDtGetCurrentDate.Rows(0)("CurrentDate")), maxdate, "dd/MM/yyyy hh:mm:ss tt")
+                ConvertToDate(CStr(oDtGetCurrentDate.Rows(0)("CurrentDate")), maxdate, "dd/MM/yyyy hh:mm:ss tt")
                 If oPtDto.OccupyDate > maxdate Then
                     oGenfunction.RunScript(Me, "ShowError('Warning', 'Shift date cannot be greater than current date & time')", False)
                     btSave.Enabled = True
