@@ -8,7 +8,7 @@ Imports Cylaza.Sysatro.CAS.Core
 Public Class IP_IPAjaxRequest
     Inherits System.Web.UI.Page
 
-    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim oInPatientBLL As New InPatientBLL
         Dim oDt As New DataTable
         Select Case Request("ReqType")

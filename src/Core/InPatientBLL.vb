@@ -3,22 +3,22 @@ Imports Cylaza.Sysatro.CAS.Domain
 Namespace Cylaza.Sysatro.CAS.Core
     Public Class InPatientBLL
 
-        Private Const HeldBedsSql As String = "from room_allocation r join bed b on b.bd_code = r.bd_code " &
-            "join room_type t on t.rt_code = r.rt_code join nursing_station n on n.ns_code = b.ns_code " &
-            "where r.ip_no = @p0 and r.rmd_releasedate is null "
+        Private Const HeldBedsSql As String = "from room_allocation r join admission a on a.ip_no = r.ip_no join bed b on b.bd_code = r.bd_code " &
+            "join room_category c on c.rc_code = b.rc_code join room_type t on t.rt_code = r.rt_code " &
+            "join nursing_station n on n.ns_code = b.ns_code where r.ip_no = @p0 and r.rmd_releasedate is null "
 
         ''' <summary>The admission and its current patient bed. The page leaves the further filter empty.</summary>
         Public Function GetPatientBedInfoById(ByVal sIpNo As String, ByVal ParamArray aFilters() As String) As DataTable
             Return GetTable("select a.admit_date as admission_date, a.doctor_name, n.ns_name as nursing_station, b.bed_no as bed_number, " &
                             "t.rt_desc as room_type, r.rmc_occupby as occupy_by, r.rmd_occupdate as occupy_date " & HeldBedsSql &
-                            "join admission a on a.ip_no = r.ip_no and r.rmc_occupby = 'P' order by r.rmd_occupdate desc", sIpNo)
+                            "and r.rmc_occupby = 'P' order by r.rmd_occupdate desc", sIpNo)
         End Function
 
         ''' <summary>Every bed the admission holds now, the patient's and the bystanders'.</summary>
         Public Function GetBedDetailsOfPatientByIpNo(ByVal sIpNo As String) As DataTable
             Return GetTable("select row_number() over (order by r.rm_slno) as sl_n0, c.rmc_desc, b.bed_no, b.bd_code, r.rmc_occupby, " &
                             "r.rmd_occupdate, t.rt_desc as room_type, n.ns_name as nur_station, b.bdc_sharedbed, r.rm_slno " & HeldBedsSql &
-                            "join room_category c on c.rc_code = b.rc_code order by r.rm_slno", sIpNo)
+                            "order by r.rm_slno", sIpNo)
         End Function
 
         ''' <summary>
