@@ -312,6 +312,8 @@ Public Class IP_BedShift
                     End If
                 End If
             End If
+        Else
+            btSave.Enabled = True
         End If
     End Sub
 
