@@ -13,7 +13,7 @@ dotnet build src/App.vbproj -nologo -v q
 # PostgreSQL (Debian's cluster); the site's connection string is in site/web.config.
 pg_ctlcluster 15 main start 2>/dev/null || true
 runuser -u postgres -- psql -q -v ON_ERROR_STOP=1 \
-  -c "DROP DATABASE IF EXISTS bedshift" \
+  -c "DROP DATABASE IF EXISTS bedshift WITH (FORCE)" \
   -c "DO \$\$BEGIN IF NOT EXISTS (SELECT FROM pg_roles WHERE rolname = 'bedshift') THEN CREATE ROLE bedshift LOGIN PASSWORD 'bedshift'; END IF; END\$\$" \
   -c "CREATE DATABASE bedshift OWNER bedshift"
 PGPASSWORD=bedshift psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U bedshift bedshift -f db/schema.sql -f db/seed.sql
