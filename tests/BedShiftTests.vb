@@ -16,6 +16,14 @@ Public Class BedShiftTests
             {"Hid_Room_Category", "RC3"}, {"Hid_Room_Type", "RT5"}, {"Hid_Room_Typedesc", "Private"}, {"hidsharetobedstatus", "N"}}
     End Function
 
+    ''' <summary>A signed-in user opens the page, types the patient number and presses Enter.</summary>
+    Private Shared Function LookUp(ByVal sTyped As String) As SiteClient
+        Dim oSite As New SiteClient()
+        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx?Module=IP")
+        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", sTyped}})
+        Return oSite
+    End Function
+
     <Fact>
     Public Sub OpensSignedInWithTheHospitalsParameter()
         Dim oSite As New SiteClient()
@@ -39,9 +47,7 @@ Public Class BedShiftTests
 
     <Fact>
     Public Sub LooksUpAnAdmittedPatient()
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", "123"}})
+        Dim oSite As SiteClient = LookUp("123")
         Assert.Equal("PT00000123", oSite.Value("Div_Patient_ID"))
         Assert.Equal("Mr. John Mathew&nbsp;,&nbsp;  <span>Male / 45Y 3M</span>", Text.RegularExpressions.Regex.Match(oSite.Html, "id=""Div_Patient_Name""[^>]*>(.*?)</div>").Groups(1).Value)
         Assert.Equal("IP2026000001", oSite.Value("Div_IP_Number"))
@@ -56,9 +62,7 @@ Public Class BedShiftTests
 
     <Fact>
     Public Sub AnEmptyNumberFindsNoAdmission()
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", "  "}})
+        Dim oSite As SiteClient = LookUp("  ")
         Assert.Contains("$('#divMessage').html('Admission not found')", oSite.Html)
     End Sub
 
@@ -66,9 +70,7 @@ Public Class BedShiftTests
     <InlineData(" pt00000124 ", "PT00000124")>
     <InlineData("999", "999")>
     Public Sub PatientNumberConvertTakesTheTypedNumber(ByVal sTyped As String, ByVal sStored As String)
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", sTyped}})
+        Dim oSite As SiteClient = LookUp(sTyped)
         Assert.Equal(sStored, oSite.Value("Div_Patient_ID"))
     End Sub
 
@@ -86,9 +88,7 @@ Public Class BedShiftTests
 
     <Fact>
     Public Sub SavesABedShift()
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx?Module=IP")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", "126"}})
+        Dim oSite As SiteClient = LookUp("126")
         Dim oShift = ShiftToPrivateBed()
         oShift(oSite.HeldBedBox(0)) = "on"
         oSite.PostBack("btSave", oShift)
@@ -108,9 +108,7 @@ Public Class BedShiftTests
     <InlineData(True, True, -30, "Shift date cannot be less than grace period")>
     <InlineData(True, True, 2, "Shift date cannot be greater than current date & time")>
     Public Sub RefusesAShiftThatBreaksARule(ByVal bChosen As Boolean, ByVal bTicked As Boolean, ByVal iHours As Integer, ByVal sWarning As String)
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", "124"}})
+        Dim oSite As SiteClient = LookUp("124")
         Dim oShift = If(bChosen, ShiftToPrivateBed(), New Dictionary(Of String, String))
         oShift("txtOccuppiedDate") = ShiftDate(Date.Now.AddHours(iHours))
         If bTicked Then
@@ -124,9 +122,7 @@ Public Class BedShiftTests
 
     <Fact>
     Public Sub AFailedSaveChangesNothing()
-        Dim oSite As New SiteClient()
-        oSite.Send(HttpMethod.Get, "/IP/BedShift.aspx")
-        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", "125"}})
+        Dim oSite As SiteClient = LookUp("125")
         Dim oShift = ShiftToPrivateBed()
         oShift("Hid_Bed_Code") = "NOBED"
         oShift(oSite.HeldBedBox(0)) = "on"
