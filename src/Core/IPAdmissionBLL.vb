@@ -8,7 +8,7 @@ Namespace Cylaza.Sysatro.CAS.Core
 
         ''' <summary>Y where the hospital prints a room allotment slip after a shift, else N.</summary>
         Public Function RoomAllotSlipIPparam(ByVal sHoCode As String) As String
-            Dim oDt As DataTable = GetTable("select ipc_roomallotslip from ip_param where ho_code = @p0", sHoCode)
+            Dim oDt As DataTable = GetIPParamVariable(sHoCode)
             Return If(oDt.Rows.Count > 0, CStr(oDt.Rows(0)("ipc_roomallotslip")), "N")
         End Function
 
