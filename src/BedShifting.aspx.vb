@@ -21,8 +21,12 @@ Public Class IP_BedShift
         Dim oDtBedInfo As New DataTable()
         Dim sPtNo As String = ptno
         Try
+            Div_IP_Number.InnerText = ""
+            Div_Patient_Name.InnerHtml = ""
+            Div_Admission_Date.InnerText = ""
+            Div_Doctor_Name.InnerText = ""
             If sPtNo.Length > 0 Then
-                oDtPatient = oPatient.GetPatientById(sPtNo, "IP", "", "", "").Select("", "admitdate desc").CopyToDataTable()
+                oDtPatient = New DataView(oPatient.GetPatientById(sPtNo, "IP", "", "", ""), "", "admitdate desc", DataViewRowState.CurrentRows).ToTable()
                 If oDtPatient.Rows.Count > 0 Then
                     Div_Patient_ID.Value = sPtNo
                     sPatient = StrConv(oDtPatient.Rows(0)("PTC_TITLE").ToString.Replace(".", "") & ". " & oDtPatient.Rows(0)("PTC_PTNAME"), VbStrConv.ProperCase)
@@ -264,7 +268,7 @@ Public Class IP_BedShift
                     lst.Add(1)
                 End If
             Next
-            If lst.Count > 0 Then
+            If lst.Count > 0 OrElse rptBedList.Items.Count = 0 Then
                 oGenfunction.RunScript(Me, "ShowError('Warning','Please Select a Bed');", False)
                 btSave.Enabled = True
                 Div_BedShift_Room_Type.Value = Hid_Room_Typedesc.Value

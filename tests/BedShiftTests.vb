@@ -35,6 +35,9 @@ Public Class BedShiftTests
         Next
         Assert.Contains("DrawDatePicker();setMaxTime(new Date());", oSite.Html)
         Assert.Contains("id=""radzerorent""", oSite.Html)
+        Dim oNoHospital As New SiteClient(False)
+        oNoHospital.Send(HttpMethod.Post, "/SignIn.aspx", New Dictionary(Of String, String) From {{"UserCode", "U1"}})
+        Assert.Contains("id=""btSave""", oNoHospital.Html)
     End Sub
 
     <Fact>
@@ -60,10 +63,15 @@ Public Class BedShiftTests
         Assert.Equal({"General", "First Floor Station", ""}, oBeds(1).Skip(5))
     End Sub
 
-    <Fact>
-    Public Sub AnEmptyNumberFindsNoAdmission()
-        Dim oSite As SiteClient = LookUp("  ")
+    <Theory>
+    <InlineData("  ")>
+    <InlineData("999")>
+    Public Sub ANumberWithNoAdmissionFindsNone(ByVal sTyped As String)
+        Dim oSite As SiteClient = LookUp("123")
+        oSite.PostBack("Btnpatid", New Dictionary(Of String, String) From {{"Div_Patient_ID", sTyped}})
         Assert.Contains("$('#divMessage').html('Admission not found')", oSite.Html)
+        Assert.Equal("", oSite.Value("Div_IP_Number"))
+        Assert.Empty(oSite.HeldBeds())
     End Sub
 
     <Theory>

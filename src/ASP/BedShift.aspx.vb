@@ -862,9 +862,9 @@ Namespace ASP
             __w.Write(" <b>Share Rent</b>  ")
             parameterContainer.Controls(1).RenderControl(__w)
             Me.WriteUTF8ResourceString(__w, 21960, 3627, True)
-            ' This write calls ToString, unlike the other session writes. If HoCode is missing
-            ' from the session it throws a NullReferenceException instead of writing nothing.
-            __w.Write(Session("HoCode").ToString())
+            ' Like the other session writes, this one writes nothing when HoCode is missing
+            ' from the session.
+            __w.Write(Session("HoCode"))
             Me.WriteUTF8ResourceString(__w, 25587, 8410, True)
             parameterContainer.Controls(2).RenderControl(__w)
             __w.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf)
