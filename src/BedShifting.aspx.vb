@@ -133,7 +133,7 @@ Public Class IP_BedShift
         Dim sPatientNumber As String = ""
         Dim sRoomCategory As String = ""
         Dim bIsSaved As Boolean = True
-        Dim CheckOccupyDatesg As String = ""
+        Dim sOccupyDateCheck As String = ""
         Dim maxdate As Date = Nothing
         Dim oDtGetCurrentDate As New DataTable
 
@@ -197,8 +197,8 @@ Public Class IP_BedShift
 
 
         ConvertToDate(txtOccuppiedDate.Value, oPtDto.OccupyDate, "dd/MM/yyyy hh:mm:ss tt")
-        CheckOccupyDatesg = oInPatientBLL.CheckOccupDate(oPtDto.OccupyDate, Div_IP_Number.InnerText)
-        Select Case CheckOccupyDatesg
+        sOccupyDateCheck = oInPatientBLL.CheckOccupDate(oPtDto.OccupyDate, Div_IP_Number.InnerText)
+        Select Case sOccupyDateCheck
             Case Is = "LG"
                 oGenfunction.RunScript(Me, "ShowError('Warning', 'Shift date cannot be less than grace period')", False)
                 btSave.Enabled = True
@@ -324,20 +324,20 @@ Public Class IP_BedShift
 
     Public Function ConvertToDate(ByVal sDate As String, ByRef dReturnDate As Date, Optional ByVal sDateFormat As String = "dd/MM/yyyy hh:mm:ss tt") As Boolean
         Try
-            Dim date2 As String()
+            Dim sDateParts As String()
             sDate = sDate.Replace("-", "/")
-            date2 = sDate.Split("/"c)
-            If date2(0).Length = 1 Then
-                sDate = "0" & date2(0) & "/"
+            sDateParts = sDate.Split("/"c)
+            If sDateParts(0).Length = 1 Then
+                sDate = "0" & sDateParts(0) & "/"
             Else
-                sDate = date2(0) & "/"
+                sDate = sDateParts(0) & "/"
             End If
-            If date2(1).Length = 1 Then
-                sDate &= "0" & date2(1) & "/"
+            If sDateParts(1).Length = 1 Then
+                sDate &= "0" & sDateParts(1) & "/"
             Else
-                sDate &= date2(1) & "/"
+                sDate &= sDateParts(1) & "/"
             End If
-            sDate &= date2(2)
+            sDate &= sDateParts(2)
             Return Date.TryParseExact(sDate, sDateFormat, CultureInfo.InvariantCulture, DateTimeStyles.AdjustToUniversal, dReturnDate)
         Catch ex As Exception
             Dim genFunction As New GenFunction
@@ -399,8 +399,8 @@ Public Class IP_BedShift
 
     Protected Sub Btnpatid_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnpatid.Click
         Dim PatientId As String = Div_Patient_ID.Value
-        Dim command = New PatientBLL()
-        Dim newPatientId As String = command.PatientNumberConvert(PatientId.Trim)
+        Dim oPatient As New PatientBLL()
+        Dim newPatientId As String = oPatient.PatientNumberConvert(PatientId.Trim)
         Div_Patient_ID.Value = newPatientId
 
         hfPatientID.Value = newPatientId
