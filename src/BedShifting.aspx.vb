@@ -60,8 +60,6 @@ Public Class IP_BedShift
                 End If
             End If
             Dim genFunction As New GenFunction
-            Dim gradualBedShiftFlag As Boolean = False
-            Dim maxDate As Date = Nothing
             If sIpNo.Length > 0 Then
                 oDtBedInfo = oInPatientBLL.GetPatientBedInfoById(sIpNo, "")
                 sAdmitDate = CStr(oDtBedInfo.Rows(0)("Admission_Date"))
@@ -171,8 +169,6 @@ Public Class IP_BedShift
             oGenfunction.RunScript(Me, "ShowError('Warning','Please Select Shift To Bed')", False)
         End If
 
-        Dim sLoadByPatientNo As String = ""
-
         sIpNo = ""
         sRoomNo = ""
         sCurrBed = ""
@@ -274,8 +270,7 @@ Public Class IP_BedShift
                 Div_BedShift_Room_Type.Value = Hid_Room_Typedesc.Value
                 For incr = 0 To rptBedList.Items.Count - 1
                     ChkSel = CType(rptBedList.Items(incr).FindControl("ChkSel"), CheckBox)
-                    Dim sdaystaents As String = ChkSel.ClientID
-                    oGenfunction.RunScript(Me, "$('#" & sdaystaents & "').css('border','1px solid red')", False)
+                    oGenfunction.RunScript(Me, "$('#" & ChkSel.ClientID & "').css('border','1px solid red')", False)
                 Next
             Else
                 If Not sMsg = "" Then
@@ -300,13 +295,12 @@ Public Class IP_BedShift
 
                         End If
                     End If
-                    bIsSaved = CBool(oInPatientBLL.SaveBedShift(oPtDto))
+                    bIsSaved = oInPatientBLL.SaveBedShift(oPtDto)
                     If bIsSaved Then
                         ShowMessage("Bed Shifted Successfully", True)
                         LoadPatientInfo(Div_Patient_ID.Value)
                         LoadBedDetails()
-                        Dim sIpAdmitResult1 As String = oIpadmitBll.RoomAllotSlipIPparam(CStr(Session("HoCode")))
-                        If sIpAdmitResult1 = "Y" Then
+                        If oIpadmitBll.RoomAllotSlipIPparam(CStr(Session("HoCode"))) = "Y" Then
                             oGenfunction.RunScript(Me, "ShowDialogRoomAllotSlip('" & oPtDto.Slno & "','" & oPtDto.IpNo & "','" & oPtDto.AllocationType & "')", False)
                         End If
                         btSave.Enabled = True
@@ -374,7 +368,6 @@ Public Class IP_BedShift
 
     <WebMethod>
     Public Shared Function GetPatientOccupied(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
-        Dim oRefundRequestBLL As New RefundRequestBLL()
         Dim oDTBedOwnCharge As New DataTable()
         Dim genFunction As New GenFunction
         Dim oIpadmitBll As New IPAdmissionBLL
@@ -390,7 +383,7 @@ Public Class IP_BedShift
             Else
                 sPName = ""
             End If
-            dict.Add("pnames", sPName.ToString())
+            dict.Add("pnames", sPName)
         Catch ex As Exception
             genFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
