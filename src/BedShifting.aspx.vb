@@ -9,7 +9,7 @@ Imports System.Globalization
 Public Class IP_BedShift
     Inherits System.Web.UI.Page
 
-    Private Sub LoadPatientInfo(ByVal ptno As String)
+    Private Sub LoadPatientInfo(ByVal sPtNo As String)
         Dim oPatient As New PatientBLL
         Dim oInPatientBLL As New InPatientBLL
         Dim sPatient As String = ""
@@ -19,7 +19,6 @@ Public Class IP_BedShift
         Dim sDoctorName As String = ""
         Dim oDtPatient As New DataTable()
         Dim oDtBedInfo As New DataTable()
-        Dim sPtNo As String = ptno
         Try
             Div_IP_Number.InnerText = ""
             Div_Patient_Name.InnerHtml = ""
@@ -391,9 +390,8 @@ Public Class IP_BedShift
     End Function
 
     Protected Sub Btnpatid_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Btnpatid.Click
-        Dim PatientId As String = Div_Patient_ID.Value
         Dim oPatient As New PatientBLL()
-        Dim newPatientId As String = oPatient.PatientNumberConvert(PatientId.Trim)
+        Dim newPatientId As String = oPatient.PatientNumberConvert(Div_Patient_ID.Value.Trim)
         Div_Patient_ID.Value = newPatientId
 
         hfPatientID.Value = newPatientId
